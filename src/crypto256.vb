@@ -126,7 +126,7 @@ Class crypto256
                 inlinearr = srr.ReadLine
 
                 If (inlinearr = Nothing) Then Exit Do
-                Dim decodedLine() As Byte = Encrypt(inlinearr)
+                Dim decodedLine() As Byte = Convert.FromBase64String(Encrypt(inlinearr))
                 greal = decodedLine
             Loop
         Catch ex As Exception
