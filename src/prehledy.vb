@@ -76,8 +76,7 @@ Public Class prehledy
             Dim Arr As ArrayList = AdreArray(zakaznik.SelectedIndex)
             pomCol = pomCol & " and zak=" & Arr(0)
         End If
-        ' rozdil is appended after the columns of vazeni, which is why the reader reads it at
-        ' index 9. Adding a column to vazeni shifts that index.
+        ' rozdil is appended after all the columns of vazeni, so the reader finds it by name.
         Dim Sql As String = "SELECT *, ohm-phm as rozdil FROM vazeni WHERE prijezd>='" & datodod & "' and prijezd<='" & datdodo & "'" & pomCol
         Dim reader As SqlCeDataReader = Nothing
         Dim conn As New SqlCeConnection(database.ConnString)
@@ -114,8 +113,8 @@ Public Class prehledy
                     End If
                 End If
 
-                If Not reader.IsDBNull(9) Then
-                    Dim test As String = reader.GetValue(9).ToString
+                If Not reader.IsDBNull(reader.GetOrdinal("rozdil")) Then
+                    Dim test As String = reader.GetValue(reader.GetOrdinal("rozdil")).ToString
                     If IsNumeric(test.Replace(".", ",")) Then
                         rozdil = Math.Round(CDbl(test.Replace(".", ",")), 3).ToString
                     End If

@@ -99,6 +99,10 @@ Namespace System.Data.SqlServerCe
             Return Inner.IsDBNull(i)
         End Function
 
+        Public Function GetOrdinal(ByVal name As String) As Integer
+            Return Inner.GetOrdinal(name)
+        End Function
+
         Public Function GetValue(ByVal i As Integer) As Object
             Return Inner.GetValue(i)
         End Function
