@@ -15,7 +15,7 @@ cd tests/bin/Debug/net48
 cp "$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"/xunit.runner.console/2.9.3/tools/net472/* .
 rm -rf keyfile.cry licence.cry log COM*
 set +e
-MONO_IOMAP=all LANG=cs_CZ.UTF-8 xvfb-run -a -s "-screen 0 1280x800x24" env LD_PRELOAD="$PWD/../../../../stubs/scale/ptyshim.so" \
+MONO_IOMAP=all LANG=cs_CZ.UTF-8 timeout 1200 xvfb-run -a -s "-screen 0 1280x800x24" env LD_PRELOAD="$PWD/../../../../stubs/scale/ptyshim.so" \
   mono xunit.console.exe RegWeighing.Tests.dll -noappdomain -parallel none 2>&1 | tee ../../../../test.log
 status=${PIPESTATUS[0]}
 set -e

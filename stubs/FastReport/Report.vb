@@ -35,7 +35,8 @@ Public Class Report
         For Each row As DataRow In Sources(SourceName).Table.Rows
             Dim page As New Text.StringBuilder
             For Each field As String In Fields
-                page.AppendLine(field & ": " & Convert.ToString(row(field)))
+                ' A field the data lacks prints empty, as the label's query has no VyberOD/VyberDO.
+                page.AppendLine(field & ": " & If(row.Table.Columns.Contains(field), Convert.ToString(row(field)), ""))
             Next
             Pages.Add(page.ToString())
         Next
