@@ -7,7 +7,7 @@
 ' 2 ASC: "R" CR LF -> "status,weight kg" CR LF
 ' 3 DINI ONDE: "R" CR LF -> "status,GS,weight,kg" CR LF
 ' 4 Precia Molen: SOH ENQ "01L" CR LF -> "01L" status, padding to 8 characters, weight "kg" CR LF
-' 5 SMART: "P" CR -> weight with "?" before it when unstable, " kg" CR LF
+' 5 SMART: "P" CR -> weight with "?" before it when unstable, " kg" CR
 Module Scale
     Private Output As IO.Stream
 
@@ -47,7 +47,7 @@ Module Scale
                 If protocol = 2 And poll = "R" Then Send(status & "," & weight.PadLeft(8) & " kg" & vbCrLf)
                 If protocol = 3 And poll = "R" Then Send(status & ",GS," & weight.PadLeft(8) & ",kg" & vbCrLf)
                 If protocol = 4 And poll = "01L" Then Send(("01L" & status).PadRight(8) & weight.PadLeft(8, "0"c) & "kg" & vbCrLf)
-                If protocol = 5 And poll = "P" Then Send(" " & If(status = "US", "?", " ") & weight.PadLeft(8) & " kg" & vbCrLf)
+                If protocol = 5 And poll = "P" Then Send(" " & If(status = "US", "?", " ") & weight.PadLeft(8) & " kg" & vbCr)
                 line = ""
             Else
                 line &= Chr(b)
@@ -57,7 +57,12 @@ Module Scale
 
     Private Sub Send(ByVal frame As String)
         Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(frame)
-        Output.Write(bytes, 0, bytes.Length)
-        Output.Flush()
+        Try
+            Output.Write(bytes, 0, bytes.Length)
+            Output.Flush()
+        Catch ex As IO.IOException
+            ' The port was closed: the scale is switched off.
+            Environment.Exit(0)
+        End Try
     End Sub
 End Module
