@@ -8,8 +8,9 @@ Public Class Konfigurace
     Public Sub New()
         FyMacAddr = ""
         For Each nic As NetworkInterface In NetworkInterface.GetAllNetworkInterfaces()
-            If nic.NetworkInterfaceType <> NetworkInterfaceType.Loopback AndAlso nic.GetPhysicalAddress().ToString() <> "" Then
-                FyMacAddr = nic.GetPhysicalAddress().ToString()
+            Dim mac As String = nic.GetPhysicalAddress().ToString()
+            If nic.NetworkInterfaceType <> NetworkInterfaceType.Loopback AndAlso mac <> "" Then
+                FyMacAddr = mac
                 Exit For
             End If
         Next
