@@ -39,7 +39,7 @@ Public Class SetUp
             setKonf("Proto", CStr(Proto.SelectedIndex)) And _
             setKonf("defPozn", defPozn.Text) And _
             setKonf("rVstup", CStr(IIf(rVstup.Checked, "1", "0"))) And _
-            setKonf("CasTime", CStr(CasTime.Value)) Then Me.Dispose()
+            setKonf("CasTime", CStr(CasTime.Value)) Then Me.Close()
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click

@@ -50,6 +50,7 @@ Public Class StartTests
                      End Sub)
             Pump(3000, Function() Panel(main) IsNot Nothing AndAlso Panel(main) IsNot before)
             Assert.NotSame(before, Panel(main))
+            Assert.True(main.Enabled)
             Assert.Equal({3, 4, 300}, {konstanty.ComPort, konstanty.ComProtocol, konstanty.CASTimer})
             Assert.True(konstanty.RucniVstup)
             Dim again As New SetUp
