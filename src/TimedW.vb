@@ -595,7 +595,7 @@ Public Class TimedW
         aID = -1
         If konstanty.RucniVstup Then aHm.Text = "0"
         regID.Text = ""
-        zakaznik.Text = ""
+        zakaznik.SelectedIndex = 0
         naklad.Text = ""
         regID.ReadOnly = False
         GroupBox1.BackColor = pBG

@@ -64,16 +64,18 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 4: Nový after selecting an open weighing makes the next save a new arrival.</summary>
+    ''' <summary>Job 4: Nový after choosing a customer and selecting an open weighing makes the next save a new arrival with no customer.</summary>
     <Fact>
     Sub NewAfterSelectingGivesNewArrival()
         ResetDatabase()
+        Sql("INSERT INTO adresy (jmeno, adresa) VALUES (@p0, @p1)", "Stavby a.s.", "Praha")
         Dim main As Form1 = StartMainForm()
         Try
             Dim tw As TimedW = Panel(main)
             tw.regID.Text = "1A1"
             tw.aHm.Text = "100"
             tw.Button1.PerformClick()
+            tw.zakaznik.SelectedIndex = 1
             tw.prehled.Items(0).Selected = True
             tw.Button2.PerformClick()
             Assert.Equal({"Příjezd", "", "False"}, {tw.SaveType.Text, tw.regID.Text, tw.regID.ReadOnly.ToString})
@@ -81,6 +83,7 @@ Public Class WeighingTests
             tw.aHm.Text = "200"
             tw.Button1.PerformClick()
             Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM vazeni WHERE odjezd IS NULL")))
+            Assert.Equal(-1L, CLng(Sql("SELECT zak FROM vazeni WHERE spz=@p0", "2B2")))
         Finally
             main.Dispose()
         End Try
