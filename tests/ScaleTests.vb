@@ -20,19 +20,9 @@ Public Class ScaleTests
             main = StartMainForm()
             Dim port As IO.Ports.SerialPort = Field(main, "SP")
             Assert.True(port.IsOpen)
-            ' Mono never raises DataReceived on Linux: this raises it through Mono's own
-            ' OnDataReceived whenever the scale's answer waits in the port, one at a time.
-            Dim raise As Reflection.MethodInfo = GetType(IO.Ports.SerialPort).GetMethod("OnDataReceived", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(IO.Ports.SerialDataReceivedEventArgs)}, Nothing)
-            Dim received As Object = Activator.CreateInstance(GetType(IO.Ports.SerialDataReceivedEventArgs), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {IO.Ports.SerialData.Chars}, Nothing)
-            Dim events As New Threading.Thread(
-                Sub()
-                    Do While raising
-                        Try
-                            If port.IsOpen AndAlso port.BytesToRead > 0 Then raise.Invoke(port, {received}) Else Threading.Thread.Sleep(5)
-                        Catch ex As Exception
-                        End Try
-                    Loop
-                End Sub)
+            ' Mono never raises DataReceived on Linux: the same stand-in as in the started program
+            ' raises it, until the test ends.
+            Dim events As New Threading.Thread(Sub() Global.Scale.SerialEvents.Raise(Function() raising))
             events.IsBackground = True
             events.Start()
             Dim tw As TimedW = Panel(main)
