@@ -188,6 +188,8 @@ Public Class prehledy
             If vypis Then
                 Exit Sub
             End If
+            ' The whole overview takes the days and filters chosen above the list, as Vybrat does.
+            pomCol = " WHERE prijezd>=@od and prijezd<@do and (@kate=-1 or kate=@kate) and (@mate=-1 or mate=@mate) and (@zak=-1 or zak=@zak)"
             Sql = "SELECT *, ohm-phm AS rozdil, '" & PVyberOD & "' as VyberOD, '" & PVyberDO & "' as VyberDO FROM vazeni" & pomCol & " order by zakaznik, mate, datum"
 
             ' The ORDER BY matches the chosen template: prehled.frx sorts by customer first,
@@ -223,11 +225,19 @@ Public Class prehledy
             Sql = "SELECT *, ohm-phm AS rozdil FROM vazeni" & pomCol
             report.Load(Form1.AppStartupPath & "\stitek.frx")
         End If
+        Dim conn As New SqlCeConnection(database.ConnString)
         Try 'zkusim otevrit spojeni 
-            Dim conn As New SqlCeConnection(database.ConnString)
             conn.Open()
             Dim tableDataSet As New DataSet
             Dim tableCommand As New SqlCeDataAdapter(Sql, conn)
+            If prehled.SelectedItems.Count = 0 Then
+                ' Index 0 of each combo is the placeholder id -1, which applies no filter.
+                tableCommand.SelectCommand.Parameters.AddWithValue("@od", datumod.Value.Date)
+                tableCommand.SelectCommand.Parameters.AddWithValue("@do", datumdo.Value.Date.AddDays(1))
+                tableCommand.SelectCommand.Parameters.AddWithValue("@kate", SkupArray(Math.Max(kateSelect.SelectedIndex, 0))(0))
+                tableCommand.SelectCommand.Parameters.AddWithValue("@mate", SortArray(Math.Max(zboziSelect.SelectedIndex, 0))(0))
+                tableCommand.SelectCommand.Parameters.AddWithValue("@zak", AdreArray(Math.Max(zakaznik.SelectedIndex, 0))(0))
+            End If
             ' With Passthrough and Add, Fill creates table "stitky" with whatever columns the
             ' query returns. That name must match the data source used in the .frx templates.
             tableCommand.MissingMappingAction = MissingMappingAction.Passthrough
@@ -239,10 +249,12 @@ Public Class prehledy
             report.GetDataSource("stitky").Enabled = True
             report.Prepare(True)
             report.PrintPrepared()
-            conn.Close()
         Catch ex As Exception
-            log.WriteLog(ex.Message & vbCr & vbCr & Environment.StackTrace)
+            log.WriteLog(ex.Message & vbCr & vbCr & ex.StackTrace)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            conn.Close()
+            conn.Dispose()
         End Try
     End Sub
 

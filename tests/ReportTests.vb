@@ -34,6 +34,9 @@ Public Class ReportTests
         ResetDatabase()
         AddWeighing("DRUHY", 2, "A")
         AddWeighing("PRVNI", 1, "B")
+        AddWeighing("STARY", 1, "C")
+        Sql("UPDATE vazeni SET prijezd=@p0 WHERE spz='STARY'", Today.AddDays(-3))
+        Sql("INSERT INTO material (popis, pozn) VALUES ('Štěrk', '')")
         Dim main As Form1 = StartMainForm()
         Dim settings As New SetUp
         Dim overview As New prehledy
@@ -54,6 +57,12 @@ Public Class ReportTests
             Assert.Equal("Nebyla vybrána položka tisknout celý přehled?" & vbLf, MessagesOf(Sub() overview.Button4.PerformClick(), DialogResult.Yes))
             Dim byMaterial As String = IO.File.ReadAllText(InFolder("prehledm.prn"))
             Assert.InRange(byMaterial.IndexOf("spz: PRVNI"), 0, byMaterial.IndexOf("spz: DRUHY"))
+            Assert.DoesNotContain("STARY", byMaterial)
+            ' The whole overview keeps to the chosen material too.
+            Sql("UPDATE vazeni SET mate=(SELECT id FROM material) WHERE spz='DRUHY'")
+            overview.zboziSelect.SelectedIndex = 1
+            MessagesOf(Sub() overview.Button4.PerformClick(), DialogResult.Yes)
+            Assert.Equal("spz: DRUHY", IO.File.ReadAllLines(InFolder("prehledm.prn")).Single(Function(line) line.StartsWith("spz: ")))
 
             overview.RadioButton1.Checked = True
             Assert.EndsWith("Nebyl nalezen formulář přehledu, prosím vytvořte ho v nastavení aplikace." & vbLf,

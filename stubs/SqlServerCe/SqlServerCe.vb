@@ -28,7 +28,7 @@ Namespace System.Data.SqlServerCe
     End Class
 
     Public Class SqlCeCommand
-        Private ReadOnly Inner As MySqlCommand
+        Friend ReadOnly Inner As MySqlCommand
 
         Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
             Inner = New MySqlCommand(ToMariaDb(sql), connection.Inner)
@@ -114,9 +114,11 @@ Namespace System.Data.SqlServerCe
 
     Public Class SqlCeDataAdapter
         Private ReadOnly Inner As MySqlDataAdapter
+        Public ReadOnly Property SelectCommand As SqlCeCommand
 
         Public Sub New(ByVal sql As String, ByVal connection As SqlCeConnection)
-            Inner = New MySqlDataAdapter(SqlCeCommand.ToMariaDb(sql), connection.Inner)
+            SelectCommand = New SqlCeCommand(sql, connection)
+            Inner = New MySqlDataAdapter(SelectCommand.Inner)
         End Sub
 
         Public Property MissingMappingAction As MissingMappingAction
