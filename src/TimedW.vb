@@ -31,10 +31,12 @@ Public Class TimedW
             Try
                 SerialPort.Open()
             Catch ex As Exception
-                log.WriteLog(ex.Message & vbCr & vbCr & Environment.StackTrace)
+                log.WriteLog(ex.Message & vbCr & vbCr & ex.StackTrace)
                 MsgBox("Překontrolujte nastavení portu." & vbCrLf & ex.Message, vbCritical, "Chyba")
-                ' If the port cannot be opened, the control disposes itself after the message.
+                ' If the port cannot be opened, the control disposes itself after the message and
+                ' loads nothing more.
                 Dispose()
+                Exit Sub
             End Try
         Else
             ' In manual entry there is no serial port, so the weight is typed into aHm.
@@ -536,12 +538,14 @@ Public Class TimedW
             command.Parameters.AddWithValue("@poznamka", aPozn)
         End If
 
-        ' A failed command is only logged. The form below is still cleared and the list reloaded.
+        ' A failed command keeps the form as it is, so the weighing can be saved again.
         Try
             conn.Open()
             command.ExecuteScalar()
         Catch ex As Exception
             log.WriteLog("Chyba vykonání příkazu: " & sql & vbCr & vbCr & ex.Message)
+            MsgBox(ex.Message, vbCritical + vbOKOnly, "Chyba")
+            Exit Sub
         Finally
             conn.Close()
             conn.Dispose()
@@ -553,6 +557,8 @@ Public Class TimedW
         regID.ReadOnly = False
         naklad.Text = ""
         aID = -1
+        ' The next departure starts again from the configured note.
+        aPozn = Konfigurace.getKonf("defPozn", "")
         taraSelect.SelectedIndex = 0
         zakaznik.SelectedIndex = 0
         kateSelect.SelectedIndex = 0

@@ -83,6 +83,7 @@ Public Class adresy
                     cmd.ExecuteScalar()
                 Catch exp As Exception
                     log.WriteLog("Chyba vykonání příkazu: " + strSQL + vbCr + vbCr + exp.Message)
+                    MsgBox(exp.Message, vbOKOnly + vbCritical, "Chyba")
                 Finally
                     conn.Close()
                     conn.Dispose()
@@ -130,13 +131,14 @@ Public Class adresy
                 cmd.ExecuteScalar()
             Catch exp As Exception
                 log.WriteLog("Chyba vykonání příkazu: " + strSQL + vbCr + vbCr + exp.Message)
+                ' A failed save keeps the typed fields.
+                MsgBox(exp.Message, vbOKOnly + vbCritical, "Chyba")
+                Exit Sub
             Finally
                 conn.Close()
                 conn.Dispose()
             End Try
 
-            ' Fields are cleared and the list reloaded even if the command failed; the error goes
-            ' only to the log.
             puvID.Text = ""
             txtPopis.Text = ""
             txtAdres.Text = ""

@@ -88,11 +88,12 @@ Public Class kategorie
                 Catch ex As Exception
                     'Log
                     log.WriteLog("Chyba vykonání příkazu: " + sql + Chr(13) + Chr(13) + ex.Message)
+                    MsgBox(ex.Message, 16, "Chyba")
                 Finally
                     sqlCon.Close()
                     sqlCon.Dispose()
                 End Try
-                ' The form is cleared and reloaded even if the delete failed.
+                ' The form is cleared and reloaded even if the delete failed, after its message.
                 puvID.Text = ""
                 txtPopis.Text = ""
                 txtPozn.Text = ""
@@ -140,12 +141,13 @@ Public Class kategorie
         Catch ex As Exception
             'Log
             log.WriteLog("Chyba vykonání příkazu: " + sql + Chr(13) + Chr(13) + ex.Message)
+            ' A failed save keeps the typed fields.
+            MsgBox(ex.Message, 16, "Chyba")
+            Exit Sub
         Finally
             sqlCon.Close()
             sqlCon.Dispose()
         End Try
-        ' The fields are cleared and the list is reloaded even when the save failed and was only
-        ' logged.
         puvID.Text = ""
         txtPopis.Text = ""
         txtPozn.Text = ""

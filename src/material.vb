@@ -71,12 +71,13 @@ Public Class material
                     sqlCommand.ExecuteScalar()
                 Catch ex As Exception
                     log.WriteLog("Chyba vykonání příkazu: " + sqlstr + vbCr + vbCr + ex.Message)
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
                 Finally
                     conn.Close()
                     conn.Dispose()
                 End Try
-                ' The fields are cleared and the list reloaded even when the delete failed; errors
-                ' only go to the log.
+                ' The fields are cleared and the list reloaded even when the delete failed, after
+                ' its message.
                 puvID.Text = ""
                 txtPopis.Text = ""
                 txtPozn.Text = ""
@@ -116,13 +117,16 @@ Public Class material
             sqlCommand.ExecuteScalar()
         Catch ex As Exception
             log.WriteLog("Chyba vykonání příkazu: " + sqlstr + vbCr + vbCr + ex.Message)
+            ' A failed save keeps the typed fields.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+            Exit Sub
         Finally
             conn.Close()
             conn.Dispose()
         End Try
 
 
-        ' As with delete, the form resets and reloads whether or not the command succeeded.
+        ' After a successful save the form resets and reloads.
         puvID.Text = ""
         txtPopis.Text = ""
         txtPozn.Text = ""

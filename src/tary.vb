@@ -89,8 +89,8 @@ Public Class tary
             Exit Sub
         End If
 
-        ' The check turns dots into commas, while the save below turns commas into dots. The two
-        ' rewrites must stay in step, or input that passes here can fail to parse.
+        ' The check and the save below both turn dots into commas and read the text with the
+        ' current culture, so input that passes here parses there.
         If Not IsNumeric(txtTara.Text.Trim().Replace(".", ",")) Then
             MsgBox("Hodnota táry musí být číslo.", MsgBoxStyle.Critical, "Chyba")
             Exit Sub
@@ -107,9 +107,9 @@ Public Class tary
         Dim cmdSQLCommand As New SqlCeCommand(sSqlString, cnCeDatabase)
         Try
             cmdSQLCommand.Parameters.AddWithValue("@popis", txtPopis.Text.Trim())
-            ' Commas become dots and parsing uses the invariant culture, so "12,5" and "12.5" both
-            ' store 12.5.
-            cmdSQLCommand.Parameters.AddWithValue("@tara", Double.Parse(txtTara.Text.Trim().Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
+            ' Dots become commas and CDbl parses with the current culture, so "12,5" and "12.5"
+            ' both store 12.5.
+            cmdSQLCommand.Parameters.AddWithValue("@tara", CDbl(txtTara.Text.Trim().Replace(".", ",")))
             ' The insert statement has no @id, so this parameter is added only for updates.
             If puvID.Text.Trim() <> "" Then
                 cmdSQLCommand.Parameters.AddWithValue("@id", CInt(puvID.Text.Trim()))
@@ -118,12 +118,13 @@ Public Class tary
             cmdSQLCommand.ExecuteScalar()
         Catch ex As Exception
             log.WriteLog("Chyba vykonání příkazu: " & sSqlString & vbCr & vbCr & ex.Message)
+            ' A failed save keeps the typed entry.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+            Exit Sub
         Finally
             cnCeDatabase.Close()
             cnCeDatabase.Dispose()
         End Try
-        ' The fields are cleared and the list reloaded even when the command failed. The error
-        ' appears only in the log.
         puvID.Text = ""
         txtPopis.Text = ""
         txtTara.Text = ""
@@ -146,6 +147,7 @@ Public Class tary
                     cmdSQLCommand.ExecuteScalar()
                 Catch ex As Exception
                     log.WriteLog("Chyba vykonání příkazu: " & sSqlString & vbCr & vbCr & ex.Message)
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
                 Finally
                     cnCeDatabase.Close()
                     cnCeDatabase.Dispose()

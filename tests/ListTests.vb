@@ -16,6 +16,9 @@ Public Class ListTests
             Dim rows As ListView = Field(list, "prehled")
             popis.Text = "Štěrk"
             other.Text = first
+            ' A save that fails says so and keeps what was typed.
+            Assert.NotEqual("", MessagesWithoutDatabase(Sub() Field(list, "Button1").PerformClick()))
+            Assert.Equal({"Štěrk", first}, {popis.Text, other.Text})
             Field(list, "Button1").PerformClick()
             Assert.Equal({"Štěrk", first}, {rows.Items(0).SubItems(1).Text, rows.Items(0).SubItems(2).Text})
 
@@ -54,6 +57,11 @@ Public Class ListTests
             list.txtTara.Text = "5.5"
             list.Button1.PerformClick()
             Assert.Equal(5.5, CDbl(Sql("SELECT tara FROM tary")))
+            ' What the numeric check takes, the save reads the same way.
+            list.txtPopis.Text = "Vlek"
+            list.txtTara.Text = "1 250"
+            list.Button1.PerformClick()
+            Assert.Equal(1250.0, CDbl(Sql("SELECT tara FROM tary WHERE popis=@p0", "Vlek")))
         Finally
             list.Dispose()
             main.Dispose()

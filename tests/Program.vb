@@ -73,6 +73,17 @@ Friend Module Program
         Return texts
     End Function
 
+    ''' <summary>Runs act with the program's database missing and returns the messages it shows.</summary>
+    Function MessagesWithoutDatabase(ByVal act As Action) As String
+        Dim setting As String = Environment.GetEnvironmentVariable("REGWEIGHING_DB")
+        Environment.SetEnvironmentVariable("REGWEIGHING_DB", setting & ";Database=chybi")
+        Try
+            Return MessagesOf(act)
+        Finally
+            Environment.SetEnvironmentVariable("REGWEIGHING_DB", setting)
+        End Try
+    End Function
+
     ''' <summary>A field or control of the program's object (or of Mono's) that a test can't name.</summary>
     Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance

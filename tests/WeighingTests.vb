@@ -59,6 +59,12 @@ Public Class WeighingTests
             tw.aHm.Text = "12 t"
             Assert.Equal("Není načtena hmotnost" & vbLf, MessagesOf(Sub() tw.Button1.PerformClick()))
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM vazeni")))
+            ' A save that fails says so and keeps the weighing to be saved again.
+            tw.aHm.Text = "12500"
+            Assert.NotEqual("", MessagesWithoutDatabase(Sub() tw.Button1.PerformClick()))
+            Assert.Equal({"1A2 3456", "12500"}, {tw.regID.Text, tw.aHm.Text})
+            tw.Button1.PerformClick()
+            Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM vazeni WHERE spz=@p0", "1A2 3456")))
         Finally
             main.Dispose()
         End Try
@@ -142,16 +148,13 @@ Public Class WeighingTests
     Sub FailedCommandIsLogged()
         ResetDatabase()
         Dim main As Form1 = StartMainForm()
-        Dim setting As String = Environment.GetEnvironmentVariable("REGWEIGHING_DB")
         Dim logFile As String = IO.Path.Combine(Application.StartupPath, "log", "log-" & Now.Year & Now.Month & Now.Day & ".txt")
         Dim list As New kategorie
         Try
             If IO.File.Exists(logFile) Then IO.File.Delete(logFile)
-            Environment.SetEnvironmentVariable("REGWEIGHING_DB", setting & ";Database=chybi")
-            list.Show()
+            MessagesWithoutDatabase(Sub() list.Show())
             Assert.Contains("Chyba vykonání příkazu: SELECT * FROM kategorie order by popis", IO.File.ReadAllText(logFile))
         Finally
-            Environment.SetEnvironmentVariable("REGWEIGHING_DB", setting)
             list.Dispose()
             main.Dispose()
         End Try
