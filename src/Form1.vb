@@ -83,7 +83,7 @@ Public Class Form1
         frm.ShowDialog()
         Dim i As Integer
         If Panel1.Controls.Count > 0 Then
-            For i = Panel1.Controls.Count - 1 To 0
+            For i = Panel1.Controls.Count - 1 To 0 Step -1
                 Panel1.Controls.RemoveAt(i)
             Next
         End If
@@ -146,7 +146,7 @@ Public Class Form1
         frm.ShowDialog()
         Dim i As Integer
         If Panel1.Controls.Count > 0 Then
-            For i = Panel1.Controls.Count - 1 To 0
+            For i = Panel1.Controls.Count - 1 To 0 Step -1
                 Panel1.Controls.RemoveAt(i)
             Next
 
@@ -160,7 +160,7 @@ Public Class Form1
         frm.ShowDialog()
         Dim i As Integer
         If Panel1.Controls.Count > 0 Then
-            For i = Panel1.Controls.Count - 1 To 0
+            For i = Panel1.Controls.Count - 1 To 0 Step -1
                 Panel1.Controls.RemoveAt(i)
             Next
 
@@ -174,7 +174,7 @@ Public Class Form1
         frm.ShowDialog()
         Dim i As Integer
         If Panel1.Controls.Count > 0 Then
-            For i = Panel1.Controls.Count - 1 To 0
+            For i = Panel1.Controls.Count - 1 To 0 Step -1
                 Panel1.Controls.RemoveAt(i)
             Next
 
@@ -188,7 +188,7 @@ Public Class Form1
         frm.ShowDialog()
         Dim i As Integer
         If Panel1.Controls.Count > 0 Then
-            For i = Panel1.Controls.Count - 1 To 0
+            For i = Panel1.Controls.Count - 1 To 0 Step -1
                 Panel1.Controls.RemoveAt(i)
             Next
 

@@ -52,8 +52,8 @@ Public Class SetUp
             rpt.FileName = Form1.AppStartupPath & "\stitek.frx"
         End If
 
+        Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
         Try
-            Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
             conn.Open()
             Dim ds As New DataSet
             ' One row is enough to give the designer fields and sample data; the constant columns
@@ -67,10 +67,11 @@ Public Class SetUp
             rpt.GetDataSource("stitky").Enabled = True
             rpt.Prepare(True)
             rpt.Design()
-            conn.Close()
         Catch ex As Exception
-            log.WriteLog(ex.Message & vbCr & vbCr & Environment.StackTrace)
+            log.WriteLog(ex.Message & vbCr & vbCr & ex.StackTrace)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            conn.Close()
         End Try
     End Sub
 
@@ -83,8 +84,8 @@ Public Class SetUp
             rpt.FileName = Form1.AppStartupPath & "\prehled.frx"
         End If
 
+        Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
         Try
-            Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
             conn.Open()
             Dim ds As New DataSet
             Dim sqlda As New System.Data.SqlServerCe.SqlCeDataAdapter("SELECT TOP 1 *, 0 as rozdil, '' as VyberOD, '' as VyberDO FROM vazeni order by zakaznik, mate, datum", conn)
@@ -95,10 +96,11 @@ Public Class SetUp
             rpt.GetDataSource("stitky").Enabled = True
             rpt.Prepare(True)
             rpt.Design()
-            conn.Close()
         Catch ex As Exception
-            log.WriteLog(ex.Message & vbCr & vbCr & Environment.StackTrace)
+            log.WriteLog(ex.Message & vbCr & vbCr & ex.StackTrace)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            conn.Close()
         End Try
     End Sub
 
@@ -111,8 +113,8 @@ Public Class SetUp
             rpt.FileName = Form1.AppStartupPath & "\prehledm.frx"
         End If
 
+        Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
         Try
-            Dim conn As New System.Data.SqlServerCe.SqlCeConnection(database.ConnString)
             conn.Open()
             Dim ds As New DataSet
             ' The current time fills VyberOD and VyberDO with sample text for the preview.
@@ -124,10 +126,11 @@ Public Class SetUp
             rpt.GetDataSource("stitky").Enabled = True
             rpt.Prepare(True)
             rpt.Design()
-            conn.Close()
         Catch ex As Exception
-            log.WriteLog(ex.Message & vbCr & vbCr & Environment.StackTrace)
+            log.WriteLog(ex.Message & vbCr & vbCr & ex.StackTrace)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Chyba")
+        Finally
+            conn.Close()
         End Try
     End Sub
 End Class
