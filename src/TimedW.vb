@@ -92,17 +92,17 @@ Public Class TimedW
                 If Not Dreader.IsDBNull(6) Then
                     pohm = Dreader.GetDecimal(6).ToString
                 End If
-                nak = ""
-                If Not Dreader.IsDBNull(7) Then
-                    nak = Dreader.GetString(7).ToString
-                End If
                 zak = ""
+                If Not Dreader.IsDBNull(7) Then
+                    zak = Dreader.GetString(7).ToString
+                End If
+                nak = ""
                 If Not Dreader.IsDBNull(8) Then
-                    zak = Dreader.GetString(8).ToString
+                    nak = Dreader.GetString(8).ToString
                 End If
                 ' Sub-item 6 holds ordinal 7 and sub-item 7 holds ordinal 8; selecting a row
                 ' copies sub-item 7 into naklad.
-                Araylist.Add(New ListViewItem(New String() {id, spz, pr, phm, odj, pohm, nak, zak}))
+                Araylist.Add(New ListViewItem(New String() {id, spz, pr, phm, odj, pohm, zak, nak}))
             End While
             prehled.Items.Clear()
             prehled.BeginUpdate()
@@ -131,9 +131,7 @@ Public Class TimedW
         Try
             conn.Open()
             Dreader = command.ExecuteReader()
-            Dim Araylist As ArrayList
             Dim Aitem As ArrayList
-            Araylist = New ArrayList
             taraSelect.Items.Clear()
             taraSelect.BeginUpdate()
             Aitem = New ArrayList
@@ -170,9 +168,7 @@ Public Class TimedW
         Try
             conn.Open()
             Dreader = command.ExecuteReader()
-            Dim Araylist As ArrayList
             Dim Aitem As ArrayList
-            Araylist = New ArrayList
             zakaznik.Items.Clear()
             zakaznik.BeginUpdate()
             puvod.Items.Clear()
@@ -220,9 +216,7 @@ Public Class TimedW
         Try
             conn.Open()
             Dreader = command.ExecuteReader()
-            Dim Araylist As ArrayList
             Dim Aitem As ArrayList
-            Araylist = New ArrayList
             kateSelect.Items.Clear()
             kateSelect.BeginUpdate()
             Aitem = New ArrayList
@@ -258,9 +252,7 @@ Public Class TimedW
         Try
             conn.Open()
             Dreader = command.ExecuteReader()
-            Dim Araylist As ArrayList
             Dim Aitem As ArrayList
-            Araylist = New ArrayList
             zboziSelect.Items.Clear()
             zboziSelect.BeginUpdate()
             Aitem = New ArrayList
@@ -322,7 +314,7 @@ Public Class TimedW
             Dim stav As String = ""
             If konstanty.ComProtocol = 1 Then
                 Try
-                    Dim bz As String() = str.Split(CType(",", Char))
+                    Dim bz As String() = str.Split(","c)
                     If bz.Length = 3 Then
                         ' Protocol 1 frame example: "ST,GS,  12.50kg" gives status "ST" and weight
                         ' "12,50". "kg" is removed before "g".
@@ -334,7 +326,7 @@ Public Class TimedW
                 End Try
             ElseIf konstanty.ComProtocol = 2 Then
                 Try
-                    Dim bz As String() = str.Split(CType(",", Char))
+                    Dim bz As String() = str.Split(","c)
                     ' Protocol 2 expects exactly two fields, status and weight. Any other count
                     ' leaves the weight at "0".
                     If bz.Length = 2 Then
@@ -346,7 +338,7 @@ Public Class TimedW
                 End Try
             ElseIf konstanty.ComProtocol = 3 Then
                 Try
-                    Dim bz As String() = str.Split(CType(",", Char))
+                    Dim bz As String() = str.Split(","c)
                     ' Protocol 3 expects four fields, with the weight in the third.
                     If bz.Length = 4 Then
                         aHm = Konfigurace.RemoveAplhaChars(bz(2)).Replace(".", ",").Trim.Replace("kg", "").Replace("g", "")
@@ -382,7 +374,7 @@ Public Class TimedW
                     If Not IsNumeric(aHm.Replace(".", ",")) Then
                         aHm = "0.0"
                     Else
-                        Dim splt As String() = aHm.Split(CType(".", Char))
+                        Dim splt As String() = aHm.Split("."c)
                         ' An integer part made only of zeros becomes "0"; "000.5" becomes "0.5".
                         aHm = IIf(splt(0).Replace("0", "").Length < 1, "0", splt(0))
                         If splt.Length > 1 Then
@@ -408,7 +400,7 @@ Public Class TimedW
                     'pokud auto print pak odeslat enter
                     SerialPort.Write(Chr(17))
                     Threading.Thread.Sleep(konstanty.CASTimer)
-                    Dim pv, stb As String
+                    Dim pv As String
                     Try
                         str = sp.ReadTo(Chr(4))
                         pv = str.Replace(Chr(1), "")
@@ -419,7 +411,6 @@ Public Class TimedW
                         pv = pv.Substring(0, pv.Length - 2)
                         stav = pv.Substring(0, 1)
                         pv = pv.Substring(1)
-                        stb = pv.Substring(pv.Length - 2)
                         aHm = pv.Substring(0, pv.Length - 2).Replace(" ", "")
                     Catch ex As Exception
                         aHm = "0"
@@ -429,10 +420,10 @@ Public Class TimedW
                         ' Buffered lines are scanned and the first one with four comma fields
                         ' wins. Its status is the first two characters of field 0, and its weight
                         ' is field 3 minus its last two characters.
-                        Dim bz As String() = str.Split(CType(vbCr, Char))
+                        Dim bz As String() = str.Split(ControlChars.Cr)
                         If bz.Length > 0 Then
                             For Each itx As String In bz
-                                Dim rdr As String() = itx.Split(CType(",", Char))
+                                Dim rdr As String() = itx.Split(","c)
                                 If rdr.Length = 4 Then
                                     stav = rdr(0).Trim.Substring(0, 2)
                                     aHm = rdr(3).Substring(0, rdr(3).Length - 2).Replace(" ", "")
@@ -500,11 +491,11 @@ Public Class TimedW
         Dim pri As Boolean = aID = -1
         Dim sql As String = ""
         ' The timestamp has no zero padding; 9:05:07 is written as 9:5:7.
-        Dim tm As String = CStr(Now.Year) & "-" & CStr(Now.Month) & "-" & CStr(Now.Day) & " " & CStr(Now.Hour) & ":" & CStr(Now.Minute) & ":" & CStr(Now.Second)
+        Dim datumCas As String = CStr(Now.Year) & "-" & CStr(Now.Month) & "-" & CStr(Now.Day) & " " & CStr(Now.Hour) & ":" & CStr(Now.Minute) & ":" & CStr(Now.Second)
         If pri Then
             sql = "INSERT INTO vazeni (datum, spz, prijezd, phm, zakaznik, naklad, tara, tarapopis, " & _
-                    "kate, katepopis, mate, matepopis, prep, preppopis, puvod, puvodpopis, zak) values ('" & tm & "', " & _
-                    "@spz, '" & tm & "', " & aHm.Text.Replace(",", ".") & "," & _
+                    "kate, katepopis, mate, matepopis, prep, preppopis, puvod, puvodpopis, zak) values ('" & datumCas & "', " & _
+                    "@spz, '" & datumCas & "', " & aHm.Text.Replace(",", ".") & "," & _
                     " @zakaznik, @naklad, " & _
                     Tara(2).ToString.Replace(",", ".") & ",@tarapopis," & _
                     skup(0) & ", @katepopis, " & _
@@ -515,7 +506,7 @@ Public Class TimedW
         Else
             ' The weight box uses a decimal comma, but the SQL literal needs a point; "12,5" is
             ' written as 12.5.
-            sql = "UPDATE vazeni SET odjezd='" & tm & "', ohm=" & aHm.Text.Replace(",", ".") & _
+            sql = "UPDATE vazeni SET odjezd='" & datumCas & "', ohm=" & aHm.Text.Replace(",", ".") & _
                     ", poznamka=@poznamka WHERE id=" & CStr(aID)
         End If
 
@@ -645,10 +636,7 @@ Public Class TimedW
             If konstanty.ComProtocol = 2 Or konstanty.ComProtocol = 3 Then
                 SerialPort.Write("R" & vbCrLf)
             ElseIf konstanty.ComProtocol = 0 Then
-                ' Hex(5) returns the string "5", which Chr converts back to 5, so this sends the
-                ' control byte Chr(5). Chr(Hex(1)) on 1153 sends Chr(1) the same way. This only
-                ' holds for values below 10.
-                SerialPort.Write(Chr(Hex(5)))
+                SerialPort.Write(Chr(5))
                 Threading.Thread.Sleep(50)
                 Try
                     SerialPort.Write(Chr(17))
@@ -657,7 +645,7 @@ Public Class TimedW
                 End Try
 
             ElseIf konstanty.ComProtocol = 4 Then
-                SerialPort.Write(Chr(Hex(1)) & Chr(Hex(5)) & "01L" & vbCrLf)
+                SerialPort.Write(Chr(1) & Chr(5) & "01L" & vbCrLf)
             ElseIf konstanty.ComProtocol = 5 Then
                 SerialPort.Write("P" & vbCr)
             End If
@@ -672,7 +660,7 @@ Public Class TimedW
     Private Sub TextBox1_Enter(sender As Object, e As EventArgs)
         keyb.defTextBox = sender
     End Sub
-    Private Sub TextBox2_Enter(sender As Object, e As EventArgs) Handles naklad.Enter
+    Private Sub naklad_Enter(sender As Object, e As EventArgs) Handles naklad.Enter
         keyb.defTextBox = sender
     End Sub
     Private Sub regID_Enter(sender As Object, e As EventArgs) Handles regID.Enter
