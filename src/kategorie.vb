@@ -50,7 +50,7 @@ Public Class kategorie
 
         Catch ex As Exception
             'Log
-            log.WriteLog("Chyba vykonání příkazu: " + sql + Chr(13) + Chr(13) + ex.Message)
+            log.WriteLog("Chyba vykonání příkazu: " + sql + vbCr + vbCr + ex.Message)
         Finally
             sqlCon.Close()
             sqlCon.Dispose()
@@ -70,8 +70,7 @@ Public Class kategorie
         Dim sqlCon As SqlCeConnection
 
         If prehled.SelectedItems.Count > 0 Then
-            ' 36 is a Yes/No box with a question icon.
-            If MsgBox("Opravdu smazat položku " + prehled.SelectedItems(0).SubItems(1).Text + " ?", 36) = vbYes Then
+            If MsgBox("Opravdu smazat položku " + prehled.SelectedItems(0).SubItems(1).Text + " ?", vbYesNo + vbQuestion) = vbYes Then
                 'sql prikaz
                 sql = "delete from kategorie where id=@id"
 
@@ -87,8 +86,8 @@ Public Class kategorie
                     sqlCMD.ExecuteScalar()
                 Catch ex As Exception
                     'Log
-                    log.WriteLog("Chyba vykonání příkazu: " + sql + Chr(13) + Chr(13) + ex.Message)
-                    MsgBox(ex.Message, 16, "Chyba")
+                    log.WriteLog("Chyba vykonání příkazu: " + sql + vbCr + vbCr + ex.Message)
+                    MsgBox(ex.Message, vbCritical, "Chyba")
                 Finally
                     sqlCon.Close()
                     sqlCon.Dispose()
@@ -104,7 +103,7 @@ Public Class kategorie
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If txtPopis.Text.Trim = "" Then
-            MsgBox("Popis musí být vyplněn.", 16, "Chyba")
+            MsgBox("Popis musí být vyplněn.", vbCritical, "Chyba")
             Exit Sub
         End If
 
@@ -140,9 +139,9 @@ Public Class kategorie
             sqlCMD.ExecuteScalar()
         Catch ex As Exception
             'Log
-            log.WriteLog("Chyba vykonání příkazu: " + sql + Chr(13) + Chr(13) + ex.Message)
+            log.WriteLog("Chyba vykonání příkazu: " + sql + vbCr + vbCr + ex.Message)
             ' A failed save keeps the typed fields.
-            MsgBox(ex.Message, 16, "Chyba")
+            MsgBox(ex.Message, vbCritical, "Chyba")
             Exit Sub
         Finally
             sqlCon.Close()
