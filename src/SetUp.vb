@@ -10,8 +10,8 @@ Public Class SetUp
         Proto.SelectedIndex = CInt(getKonf("Proto", "0").Trim())
         ' An empty or non-numeric value keeps the designer default of 150; a stored number must
         ' lie within the control's 150–500 range.
-        If getkonf("CasTime", "") <> "" Then
-            If IsNumeric(getkonf("CasTime", "")) Then CasTime.Value = CInt(getkonf("CasTime", ""))
+        If getKonf("CasTime", "") <> "" Then
+            If IsNumeric(getKonf("CasTime", "")) Then CasTime.Value = CInt(getKonf("CasTime", ""))
         End If
         defPozn.Text = getKonf("defPozn", "")
         ' Anything other than "1", including a missing key, leaves manual entry off.

@@ -12,18 +12,16 @@ Public Class adresy
         Call LoadData()
     End Sub
     Private Sub LoadData()
-        Dim connString As String = database.ConnString
-
         Dim strSQL As String = "SELECT * FROM adresy order by jmeno"
         Dim cmd As SqlCeCommand
         Dim conn As SqlCeConnection
         Dim rdr As SqlCeDataReader = Nothing
 
-        conn = New SqlCeConnection(connString)
+        conn = New SqlCeConnection(database.ConnString)
         cmd = New SqlCeCommand(strSQL, conn)
 
         Try
-            Dim id, pozn, zak As String
+            Dim id, jmeno, adresa As String
 
             conn.Open()
             rdr = cmd.ExecuteReader()
@@ -34,9 +32,9 @@ Public Class adresy
                 ' Relies on the column order id, jmeno, adresa from SELECT *; a NULL description
                 ' or address makes GetString throw, which is only logged.
                 id = rdr.GetInt64(0).ToString
-                pozn = rdr.GetString(1)
-                zak = rdr.GetString(2)
-                lvi.Add(New ListViewItem(New String() {id, pozn, zak}))
+                jmeno = rdr.GetString(1)
+                adresa = rdr.GetString(2)
+                lvi.Add(New ListViewItem(New String() {id, jmeno, adresa}))
             Loop
 
             ' The list is cleared only after every row has been read, so a failed read leaves the
@@ -66,13 +64,11 @@ Public Class adresy
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If (prehled.SelectedItems.Count > 0) Then
             If (MsgBox("Opravdu smazat položku " + prehled.SelectedItems(0).SubItems(1).Text + " ?", vbQuestion + vbYesNo) = vbYes) Then
-                Dim connString As String = database.ConnString
-
                 Dim strSQL As String = "delete from adresy where id=@id"
                 Dim cmd As SqlCeCommand
                 Dim conn As SqlCeConnection
 
-                conn = New SqlCeConnection(connString)
+                conn = New SqlCeConnection(database.ConnString)
                 cmd = New SqlCeCommand(strSQL, conn)
 
                 Try
@@ -104,8 +100,6 @@ Public Class adresy
         ElseIf txtAdres.Text.Trim = "" Then
             MsgBox("Adresa musí být vyplněna.", vbOKOnly + vbCritical, "Chyba")
         Else
-            Dim connString As String = database.ConnString
-
             Dim strSQL As String = ""
             ' An empty hidden ID means a new entry, so an insert is used; otherwise the row with
             ' that ID is updated.
@@ -118,7 +112,7 @@ Public Class adresy
             Dim cmd As SqlCeCommand
             Dim conn As SqlCeConnection
 
-            conn = New SqlCeConnection(connString)
+            conn = New SqlCeConnection(database.ConnString)
             cmd = New SqlCeCommand(strSQL, conn)
 
             Try

@@ -1,5 +1,5 @@
 Public Class log
-    Public Shared Sub WriteLog(ByVal messa As String)
+    Public Shared Sub WriteLog(ByVal zprava As String)
         If (IO.Directory.Exists(Form1.AppStartupPath & "\log") = False) Then IO.Directory.CreateDirectory(Form1.AppStartupPath & "\log")
         Dim tw As IO.StreamWriter
         Try
@@ -7,7 +7,7 @@ Public Class log
             tw.WriteLine("=============================")
             tw.WriteLine(Now.ToString)
             tw.WriteLine("=============================")
-            tw.Write(messa & vbCr & vbCr)
+            tw.Write(zprava & vbCr & vbCr)
             tw.Close()
         Catch ex As Exception
 

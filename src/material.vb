@@ -29,8 +29,8 @@ Public Class material
                 Dim Popis As String = dr.GetString(1)
                 ' The note fills the zero-width Adresa column, so it stays hidden in the list but
                 ' can be read back on selection.
-                Dim Adresa As String = dr.GetString(2)
-                listViewItems.Add(New ListViewItem(New String() {id, Popis, Adresa}))
+                Dim Pozn As String = dr.GetString(2)
+                listViewItems.Add(New ListViewItem(New String() {id, Popis, Pozn}))
             End While
 
             'A clean, time-saving way to add the items to the ListView control in one go.

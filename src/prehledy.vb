@@ -56,11 +56,11 @@ Public Class prehledy
     End Sub
 
     Private Sub LoadData()
-        Dim datodod, datdodo As String
+        Dim datOd, datDo As String
         ' Only the date parts are used, so whole days are covered. Month and day are not
         ' zero-padded: day 5 of month 3 gives "-3-5 00:00:00".
-        datodod = datumod.Value.Year & "-" & datumod.Value.Month & "-" & datumod.Value.Day & " 00:00:00"
-        datdodo = datumdo.Value.Year & "-" & datumdo.Value.Month & "-" & datumdo.Value.Day & " 23:59:59"
+        datOd = datumod.Value.Year & "-" & datumod.Value.Month & "-" & datumod.Value.Day & " 00:00:00"
+        datDo = datumdo.Value.Year & "-" & datumdo.Value.Month & "-" & datumdo.Value.Day & " 23:59:59"
         Dim pomCol As String = ""
         If kateSelect.SelectedIndex > 0 Then
             ' Element 0 is the Int64 id read from the lookup table. Index 0 is skipped, so the
@@ -77,7 +77,7 @@ Public Class prehledy
             pomCol = pomCol & " and zak=" & Arr(0)
         End If
         ' rozdil is appended after all the columns of vazeni, so the reader finds it by name.
-        Dim Sql As String = "SELECT *, ohm-phm as rozdil FROM vazeni WHERE prijezd>='" & datodod & "' and prijezd<='" & datdodo & "'" & pomCol
+        Dim Sql As String = "SELECT *, ohm-phm as rozdil FROM vazeni WHERE prijezd>='" & datOd & "' and prijezd<='" & datDo & "'" & pomCol
         Dim reader As SqlCeDataReader = Nothing
         Dim conn As New SqlCeConnection(database.ConnString)
         Dim sqlcmd As New SqlCeCommand(Sql, conn)
@@ -93,7 +93,7 @@ Public Class prehledy
                 ' ID ITEMS
                 Dim id As String = reader.GetInt32(0).ToString  'ID
                 Dim reg As String = reader.GetString(2)            'registerId
-                Dim prajezd As String = reader.GetDateTime(3).ToString 'prijezd
+                Dim prijezd As String = reader.GetDateTime(3).ToString 'prijezd
                 Dim phm As String = reader.GetDecimal(4).ToString 'phmotnost
 
                 Dim odjezd As String = ""
@@ -141,7 +141,7 @@ Public Class prehledy
                     nak = reader.GetString(8).ToString
                 End If
 
-                seznam.Add(New ListViewItem({id, reg, prajezd, phm, odjezd, ohm, rozdil, zak, nak}))
+                seznam.Add(New ListViewItem({id, reg, prijezd, phm, odjezd, ohm, rozdil, zak, nak}))
             End While
 
             ' This is reached only if the whole read succeeded. On an error the list keeps its
@@ -274,7 +274,6 @@ Public Class prehledy
             conn.Open() 'objekt tabulky 
             'nactu soubor 
             reader = sqlcmd.ExecuteReader
-            Dim seznam As New ArrayList
 
             zakaznik.Items.Clear()
 
@@ -318,7 +317,6 @@ Public Class prehledy
             conn.Open() 'objekt tabulky 
             'nactu soubor 
             reader = sqlcmd.ExecuteReader
-            Dim seznam As New ArrayList
 
             kateSelect.Items.Clear()
 
@@ -361,7 +359,6 @@ Public Class prehledy
             conn.Open() 'objekt tabulky 
             'nactu soubor 
             reader = sqlcmd.ExecuteReader
-            Dim seznam As New ArrayList
 
             zboziSelect.Items.Clear()
 

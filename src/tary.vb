@@ -12,40 +12,39 @@ Public Class tary
     Private Sub LoadData()
         Dim sSqlString As String
         sSqlString = "SELECT * FROM tary order by popis"
-        Dim sqlDataRader As SqlCeDataReader
-        sqlDataRader = Nothing
+        Dim sqlDataReader As SqlCeDataReader
+        sqlDataReader = Nothing
         Dim cnCeDatabase As New SqlCeConnection(database.ConnString)
         Dim cmdSQLCommand As New SqlCeCommand(sSqlString, cnCeDatabase)
-        Dim lvItem As System.Windows.Forms.ListViewItem
-        Dim arrlVyplavCIS As ArrayList
+        Dim seznam As ArrayList
         Try
             cnCeDatabase.Open()
-            sqlDataRader = cmdSQLCommand.ExecuteReader
+            sqlDataReader = cmdSQLCommand.ExecuteReader
 
-            arrlVyplavCIS = New ArrayList
-            Dim ido As String
+            seznam = New ArrayList
+            Dim id As String
             Dim nazev As String
             Dim tara As String
-            While sqlDataRader.Read
+            While sqlDataReader.Read
                 ' Columns are read by position, so the table order must stay id, popis, tara,
                 ' typed Int32, String and Double. A null description throws here and aborts the
                 ' load.
-                ido = sqlDataRader.GetInt32(0).ToString()
-                nazev = sqlDataRader.GetString(1)
+                id = sqlDataReader.GetInt32(0).ToString()
+                nazev = sqlDataReader.GetString(1)
                 ' The current culture formats the value, and selecting a row copies it back into
                 ' txtTara unchanged.
-                tara = sqlDataRader.GetDouble(2).ToString()
-                arrlVyplavCIS.Add(New System.Windows.Forms.ListViewItem(New String() {ido, nazev, tara}))
+                tara = sqlDataReader.GetDouble(2).ToString()
+                seznam.Add(New System.Windows.Forms.ListViewItem(New String() {id, nazev, tara}))
 
             End While
             ' The list is cleared only after every row has been read, so a failed read leaves the
             ' old entries on screen.
             prehled.Items.Clear()
             Me.prehled.BeginUpdate()
-            prehled.Items.AddRange(arrlVyplavCIS.ToArray(GetType(System.Windows.Forms.ListViewItem)))
+            prehled.Items.AddRange(seznam.ToArray(GetType(System.Windows.Forms.ListViewItem)))
             Me.prehled.EndUpdate()
 
-            sqlDataRader.Close()
+            sqlDataReader.Close()
         Catch ex As Exception
             log.WriteLog("Chyba vykonání příkazu: " & sSqlString & vbCr & vbCr & ex.Message)
         Finally
