@@ -1,5 +1,5 @@
 Public Class ListTests
-    ''' <summary>Jobs 13–16: each list adds, edits and deletes through its own buttons.</summary>
+    ''' <summary>Each list adds, edits and deletes through its own buttons.</summary>
     <Theory>
     <InlineData("tary", "txtTara", "12,5", "7")>
     <InlineData("adresy", "txtAdres", "Praha 1", "Brno 2")>

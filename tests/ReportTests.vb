@@ -8,7 +8,7 @@ Public Class ReportTests
             Now, spz, 1000D, zakaznik, "", mate, -1)
     End Sub
 
-    ''' <summary>Job 10: the label editor writes stitek.frx naming the data source and its fields.</summary>
+    ''' <summary>The label editor writes stitek.frx naming the data source and its fields.</summary>
     <Fact>
     Sub LabelEditorWritesLayout()
         ResetDatabase()
@@ -28,7 +28,7 @@ Public Class ReportTests
         End Try
     End Sub
 
-    ''' <summary>Job 12: Tisk prints the selected label, or after Yes the whole overview; a missing layout is named.</summary>
+    ''' <summary>Tisk prints the selected label, or after Yes the whole overview; a missing layout is named.</summary>
     <Fact>
     Sub PrintLabelOverviewAndMissingLayout()
         ResetDatabase()

@@ -1,5 +1,5 @@
 Public Class ScaleTests
-    ''' <summary>Job 7: what the scale stand-in sends on COM7 appears as weight and status on the panel.</summary>
+    ''' <summary>What the scale stand-in sends on COM7 appears as weight and status on the panel.</summary>
     <Theory>
     <InlineData(0, "US", "1250.5", "1250.5", "U")>
     <InlineData(1, "ST", "1250.5", "1250,5", "ST")>

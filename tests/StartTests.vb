@@ -33,7 +33,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Job 9: Nastavení → Aplikace stores the settings and the panel is rebuilt with them.</summary>
+    ''' <summary>Nastavení → Aplikace stores the settings and the panel is rebuilt with them.</summary>
     <Fact>
     Sub SettingsAreStoredAndPanelRebuilt()
         ResetDatabase()
@@ -62,7 +62,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Job 17: the activation dialog shows this machine's MAC and a key that stays the same for it.</summary>
+    ''' <summary>The activation dialog shows this machine's MAC and a key that stays the same for it.</summary>
     <Fact>
     Sub ActivationShowsMacAndSameKey()
         ResetDatabase()
@@ -82,7 +82,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Job 18: About shows the name, version and maker.</summary>
+    ''' <summary>About shows the name, version and maker.</summary>
     <Fact>
     Sub AboutShowsNameVersionAndMaker()
         ResetDatabase()

@@ -1,5 +1,5 @@
 Public Class WeighingTests
-    ''' <summary>Jobs 2, 3 and 5: an arrival, then its departure with the note from insPozn.</summary>
+    ''' <summary>An arrival, then its departure with the note from insPozn.</summary>
     <Fact>
     Sub ArrivalThenDepartureWithNote()
         ResetDatabase()
@@ -70,7 +70,7 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 4: Nový after choosing a customer and selecting an open weighing makes the next save a new arrival with no customer.</summary>
+    ''' <summary>Nový after choosing a customer and selecting an open weighing makes the next save a new arrival with no customer.</summary>
     <Fact>
     Sub NewAfterSelectingGivesNewArrival()
         ResetDatabase()
@@ -95,7 +95,7 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 6: the keyboard types into the focused box, into the weight only in manual entry.</summary>
+    ''' <summary>The keyboard types into the focused box, into the weight only in manual entry.</summary>
     <Fact>
     Sub KeyboardTypesIntoFocusedBox()
         ResetDatabase()
@@ -128,7 +128,7 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 8: with manual entry on, the weight is typed in and no port is opened.</summary>
+    ''' <summary>With manual entry on, the weight is typed in and no port is opened.</summary>
     <Fact>
     Sub ManualEntryTakesTypedWeightAndOpensNoPort()
         ResetDatabase()
@@ -143,7 +143,7 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 20: a failed command writes its SQL to the day's log.</summary>
+    ''' <summary>A failed command writes its SQL to the day's log.</summary>
     <Fact>
     Sub FailedCommandIsLogged()
         ResetDatabase()
@@ -160,7 +160,7 @@ Public Class WeighingTests
         End Try
     End Sub
 
-    ''' <summary>Job 11: the overview lists the chosen days' weighings with their difference.</summary>
+    ''' <summary>The overview lists the chosen days' weighings with their difference.</summary>
     <Fact>
     Sub OverviewListsChosenDaysWithDifference()
         ResetDatabase()
