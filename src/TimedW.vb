@@ -13,7 +13,7 @@ Public Class TimedW
     Dim pBG As Color
     Private Sub TimedW_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not konstanty.RucniVstup Then
-            If konstanty.ComProtocol <> 1 Then
+            If konstanty.ComProtocol <> Protocols.CONTINOUS Then
                 ' The poll interval is CASTimer plus 150 ms.
                 Timer1.Interval = konstanty.CASTimer + 150
                 Timer1.Enabled = True
@@ -286,9 +286,9 @@ Public Class TimedW
         ' Display whatever is in the buffer as text
         Dim str As String = ""
 
-        ' Every protocol except 0 reads up to a CR. If that fails, whatever is buffered is used,
+        ' Every protocol except CAS reads up to a CR. If that fails, whatever is buffered is used,
         ' and "0" is used if even that fails.
-        If konstanty.ComProtocol <> 0 Then
+        If konstanty.ComProtocol <> Protocols.CAS Then
             Try
                 str = sp.ReadTo(vbCr)
             Catch ex As Exception
@@ -301,7 +301,7 @@ Public Class TimedW
         Else
             Try
                 str = sp.ReadExisting
-                ' Protocol 0 reads whatever is buffered and then pauses tm milliseconds (150
+                ' CAS reads whatever is buffered and then pauses tm milliseconds (150
                 ' unless CasTime is numeric).
                 Threading.Thread.Sleep(tm)
             Catch ex As Exception
@@ -312,11 +312,11 @@ Public Class TimedW
         If str <> "0" Then
             Dim aHm As String = "0"
             Dim stav As String = ""
-            If konstanty.ComProtocol = 1 Then
+            If konstanty.ComProtocol = Protocols.CONTINOUS Then
                 Try
                     Dim bz As String() = str.Split(","c)
                     If bz.Length = 3 Then
-                        ' Protocol 1 frame example: "ST,GS,  12.50kg" gives status "ST" and weight
+                        ' CONTINOUS frame example: "ST,GS,  12.50kg" gives status "ST" and weight
                         ' "12,50". "kg" is removed before "g".
                         aHm = bz(2).Replace(".", ",").Trim.Replace("kg", "").Replace("g", "")
                         stav = bz(0).Trim
@@ -324,10 +324,10 @@ Public Class TimedW
                 Catch ex As Exception
 
                 End Try
-            ElseIf konstanty.ComProtocol = 2 Then
+            ElseIf konstanty.ComProtocol = Protocols.ASC Then
                 Try
                     Dim bz As String() = str.Split(","c)
-                    ' Protocol 2 expects exactly two fields, status and weight. Any other count
+                    ' ASC expects exactly two fields, status and weight. Any other count
                     ' leaves the weight at "0".
                     If bz.Length = 2 Then
                         aHm = Konfigurace.RemoveAplhaChars(bz(1)).Replace(".", ",").Trim.Replace("kg", "").Replace("g", "")
@@ -336,10 +336,10 @@ Public Class TimedW
                 Catch ex As Exception
 
                 End Try
-            ElseIf konstanty.ComProtocol = 3 Then
+            ElseIf konstanty.ComProtocol = Protocols.ONDE Then
                 Try
                     Dim bz As String() = str.Split(","c)
-                    ' Protocol 3 expects four fields, with the weight in the third.
+                    ' ONDE expects four fields, with the weight in the third.
                     If bz.Length = 4 Then
                         aHm = Konfigurace.RemoveAplhaChars(bz(2)).Replace(".", ",").Trim.Replace("kg", "").Replace("g", "")
                         stav = bz(0).Trim
@@ -347,7 +347,7 @@ Public Class TimedW
                 Catch ex As Exception
 
                 End Try
-            ElseIf konstanty.ComProtocol = 5 Then
+            ElseIf konstanty.ComProtocol = Protocols.SMART Then
                 Try
                     If str.Length > 5 Then
                         ' A '?' at index 0 does not count, because IndexOf must be greater than 0
@@ -366,9 +366,9 @@ Public Class TimedW
                 Catch ex As Exception
 
                 End Try
-            ElseIf konstanty.ComProtocol = 4 Then
+            ElseIf konstanty.ComProtocol = Protocols.PRECIA Then
                 Try
-                    ' Protocol 4 ignores the first 8 characters and always clears the status.
+                    ' PRECIA ignores the first 8 characters and always clears the status.
                     Dim val As String = str.Substring(8).Trim()
                     aHm = Konfigurace.RemoveAplhaChars(val.Trim.Replace("kg", "").Replace("g", ""))
                     If Not IsNumeric(aHm.Replace(".", ",")) Then
@@ -393,7 +393,7 @@ Public Class TimedW
                 Catch ex As Exception
 
                 End Try
-            ElseIf konstanty.ComProtocol = 0 Then
+            ElseIf konstanty.ComProtocol = Protocols.CAS Then
                 ' Chr(6) alone means the scale answered the poll. It is sent Chr(17), and after
                 ' CASTimer ms the frame up to Chr(4) is read.
                 If str = Chr(6) Then
@@ -631,11 +631,11 @@ Public Class TimedW
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         If SerialPort.IsOpen Then
-            ' Poll request per protocol. Protocol 1 never gets here, because Timer1 is disabled
+            ' Poll request per protocol. CONTINOUS never gets here, because Timer1 is disabled
             ' for it at load.
-            If konstanty.ComProtocol = 2 Or konstanty.ComProtocol = 3 Then
+            If konstanty.ComProtocol = Protocols.ASC Or konstanty.ComProtocol = Protocols.ONDE Then
                 SerialPort.Write("R" & vbCrLf)
-            ElseIf konstanty.ComProtocol = 0 Then
+            ElseIf konstanty.ComProtocol = Protocols.CAS Then
                 SerialPort.Write(Chr(5))
                 Threading.Thread.Sleep(50)
                 Try
@@ -644,9 +644,9 @@ Public Class TimedW
 
                 End Try
 
-            ElseIf konstanty.ComProtocol = 4 Then
+            ElseIf konstanty.ComProtocol = Protocols.PRECIA Then
                 SerialPort.Write(Chr(1) & Chr(5) & "01L" & vbCrLf)
-            ElseIf konstanty.ComProtocol = 5 Then
+            ElseIf konstanty.ComProtocol = Protocols.SMART Then
                 SerialPort.Write("P" & vbCr)
             End If
         End If
